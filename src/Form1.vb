@@ -414,7 +414,7 @@ Public Class Form1
                     FechaServidor = Trim(Mid(TextoHora, TextPos + 1, TextPosFin - TextPos - 3))
                     FechaServidor = DateValue(FechaServidor)
 
-                    DiaSer = Day(FechaServidor)
+                    DiaSer = DateAndTime.Day(FechaServidor)
                     MesSer = Month(FechaServidor)
                     AnoSer = Year(FechaServidor)
 
@@ -469,7 +469,7 @@ Public Class Form1
             Case Else
                 FechaServidor = Now.Date
 
-                DiaSer = Day(FechaServidor)
+                DiaSer = DateAndTime.Day(FechaServidor)
                 MesSer = Month(FechaServidor)
                 AnoSer = Year(FechaServidor)
 

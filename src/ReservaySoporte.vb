@@ -1,0 +1,3 @@
+Public Class ReservaySoporte
+
+End Class

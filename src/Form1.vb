@@ -113,6 +113,9 @@ Public Class Form1
         PrimeraVez = True
         Call EliminarTemporales()
         AnydeskIniciado = False
+        ' Bajo Mono las ventanas de los WebBrowser (creadas en su constructor) quedan encima de Opciones
+        GroupBox1.SendToBack()
+        GroupBox1.BringToFront()
 
 
         WebBrowser2.Navigate("https://www.worldtimeserver.com/")

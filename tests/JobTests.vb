@@ -152,4 +152,34 @@ Public Class JobTests
         Assert.Equal(0, Recorded("--connect"))
     End Sub
 
+    <Fact>
+    Public Sub ConectarDeNuevoAsksAndConnectsAgain()
+        Answer(DialogResult.No, DialogResult.Yes)
+        Dim f = IngresarConPin(PinFor("1234567", "b14_313_02"))
+        WaitFor(Function() f.cmbVolverConectar.Visible)
+        Assert.Equal(0, Recorded("--connect"))
+        f.cmbVolverConectar.PerformClick()
+        WaitFor(Function() Recorded("--connect") = 1)
+        Assert.Equal(2, Asked.Count)
+        Assert.Equal(1, Recorded("rustdesk.exe --connect 102313142 --password "))
+    End Sub
+
+    ' Salir ends the process (End): the program runs on its own, driven through the display with xdotool.
+    <Fact>
+    Public Sub SalirEndsThePracticeAndTheProgram()
+        Dim program = Process.Start(New ProcessStartInfo("mono", "reservaspractica.exe") With {.UseShellExecute = False})
+        Try
+            Click("^Tengo reserva")
+            WaitFor(Function() Recorded("navigate https://reservas.example/ReservaPractica/") = 1)
+            Click("^Salir$")
+            Assert.True(program.WaitForExit(30000))
+            Assert.Equal(3, Recorded("taskkill /im rustdesk.exe"))
+        Finally
+            If Not program.HasExited Then program.Kill()
+        End Try
+    End Sub
+
+    Private Shared Sub Click(window As String)
+        Process.Start(New ProcessStartInfo("xdotool", "search --sync --onlyvisible --name """ & window & """ mousemove --window %1 8 8 click 1") With {.UseShellExecute = False}).WaitForExit()
+    End Sub
 End Class

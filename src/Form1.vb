@@ -134,7 +134,7 @@ Public Class Form1
 
             TextoHora = My.Computer.Clipboard.GetDataObject.GetData(DataFormats.Text)
             TextPos = InStr(1, TextoHora, "Hora :", vbTextCompare)
-            HoraServidor = Trim(Mid(HoraServidor, TextPos + 6, 3))
+            HoraServidor = Trim(Mid(TextoHora, TextPos + 6, 3))
         Loop Until Texto <> ""
         TextPos = 1
 
@@ -217,7 +217,7 @@ Public Class Form1
 
         Dim HoraMin, HoraMax As Integer
         Dim HoraSerINT As Integer
-        HoraSerINT = HoraSer
+        HoraSerINT = Hour(Now())
         HoraMin = 22 : HoraMax = -1
         For I = 0 To ContAsistidos
             If Datos(I, 1) = FechaServidor And Datos(I, 2) = TurnoSer And Datos(I, 7) = "Reservada" Then
@@ -274,6 +274,7 @@ Public Class Form1
         End If
 
         TiempoTermina = ((HoraMax - HoraSerINT) * 60) - Val(MinutosSer)
+        HoraTerm = HoraMax
 
     End Sub
     Sub IniciarAny()
@@ -676,7 +677,7 @@ Public Class Form1
         fs.Close()
 
         RunCommandCom("md ""%appdata%\RustDesk\Config""", "", True)
-        RunCommandCom("copy %Temp%\rd.tmp ""%appdata%\RustDesk\Config\RustDesk2.toml""", "", True)
+        RunCommandCom("copy ""%Temp%\rd.tmp"" ""%appdata%\RustDesk\Config\RustDesk2.toml""", "", True)
 
 
         Password = "RUSTDESK_PASSWORD"

@@ -27,10 +27,11 @@ Module Module1
         ArchvosIdentico = False
         If (My.Computer.FileSystem.FileExists(Archivo1)) Then
             Dim MD5 As System.Security.Cryptography.MD5CryptoServiceProvider = New System.Security.Cryptography.MD5CryptoServiceProvider
-            Dim fs As System.IO.FileStream = New System.IO.FileStream(Archivo1, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read, 8192)
+            Dim fs As System.IO.FileStream
             fs = New System.IO.FileStream(Archivo1, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read, 8192)
 
             MD5.ComputeHash(fs)
+            fs.Close()
 
             Dim fso = CreateObject("Scripting.FileSystemObject")
             Dim file = fso.GetFile(Archivo1)
@@ -42,7 +43,7 @@ Module Module1
             Dim value As Byte
             For Each value In hash
 
-                sb.Append(String.Format("{0:X1}", value))
+                sb.Append(String.Format("{0:X2}", value))
 
             Next value
 

@@ -24,7 +24,7 @@ Public Class Ppal
         PinSala = Mid(PinEquipo, 5, 3)
         PinBloque = Mid(PinEquipo, 2, 2)
         PinEquipo = Mid(PinEquipo, 9, 2)
-        Pin = Mid(Pin, InStr(1, Pin, "_") + 1, (InStr(7, Pin, "_") - 1) - InStr(1, Pin, "_"))
+        Pin = Mid(Pin, InStr(1, Pin, "_") + 1, Math.Max(0, (InStr(7, Pin, "_") - 1) - InStr(1, Pin, "_")))
         PinDocId = Trim(txtDocId.Text)
         Form1.Show()
         Me.Visible = False

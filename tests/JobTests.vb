@@ -114,16 +114,17 @@ Public Class JobTests
         WaitFor(Function() Recorded("--connect") = 1)
         Assert.EndsWith("Desea Conectarse al Escritorio Remoto?", Asked.Single())
         Assert.Equal(1, Recorded("cmd.exe /K md %appdata%\RustDesk\Config"))
-        Assert.Equal(1, Recorded("RustDesk2.toml"))
+        Assert.Equal(1, Recorded("cmd.exe /K copy %Temp%\rd.tmp %appdata%\RustDesk\Config\RustDesk2.toml"))
         Assert.Equal(1, Recorded("rustdesk.exe --connect 105209145 --password "))
         Assert.Contains("rendezvous_server = 'escritorio.example:21116'", File.ReadAllText(Path.Combine(Path.GetTempPath(), "rd.tmp")))
         Assert.True(f.cmbVolverConectar.Visible)
     End Sub
 
-    <Fact>
-    Public Sub WrongPinGoesBackToTheMainWindow()
+    ' The second PIN lacks its underscores.
+    <Theory, InlineData("_12345_b14_209_05"), InlineData("12345")>
+    Public Sub WrongPinGoesBackToTheMainWindow(rest As String)
         Answer(DialogResult.OK)
-        Dim f = IngresarConPin(Turno() & "_12345_b14_209_05")
+        Dim f = IngresarConPin(Turno() & rest)
         WaitFor(Function() f.IsDisposed)
         Assert.StartsWith("PIN invalido para esta fecha y hora", Asked.Single())
         Assert.True(Forms.Ppal.Visible)
@@ -162,6 +163,17 @@ Public Class JobTests
         WaitFor(Function() Recorded("--connect") = 1)
         Assert.Equal(2, Asked.Count)
         Assert.Equal(1, Recorded("rustdesk.exe --connect 102313142 --password "))
+    End Sub
+
+    ' Comparing a file hashes it and lets it go; under Mono CreateObject then throws.
+    <Fact>
+    Public Sub ComparingAFileLeavesItFreeToWrite()
+        File.WriteAllText("comparado.txt", "abc")
+        Try
+            ArchvosIdentico("comparado.txt", "900150983CD24FB0D6963F7D28E17F72")
+        Catch ex As Exception
+        End Try
+        File.WriteAllText("comparado.txt", "abcd")
     End Sub
 
     ' Salir ends the process (End): the program runs on its own, driven through the display with xdotool.

@@ -27,8 +27,7 @@ Module Module1
         ArchvosIdentico = False
         If (My.Computer.FileSystem.FileExists(Archivo1)) Then
             Dim MD5 As System.Security.Cryptography.MD5CryptoServiceProvider = New System.Security.Cryptography.MD5CryptoServiceProvider
-            Dim fs As System.IO.FileStream
-            fs = New System.IO.FileStream(Archivo1, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read, 8192)
+            Dim fs As System.IO.FileStream = New System.IO.FileStream(Archivo1, System.IO.FileMode.Open, System.IO.FileAccess.Read, System.IO.FileShare.Read, 8192)
 
             MD5.ComputeHash(fs)
             fs.Close()

@@ -599,7 +599,7 @@ Public Class Form1
     End Sub
 
     Public Sub BuscarNombreEquipo()
-        Dim NomArchivo, NomEquiCorr, NomEquiJoven As String
+        Dim NomArchivo, NomEquiCorr, IdEquipoRust As String
         DescargarNomEquipos()
         Dim MiLinea As String
         Using MiCampoTexto As New FileIO.TextFieldParser(My.Computer.FileSystem.SpecialDirectories.Temp & "\datafile_78901.tmp")
@@ -626,14 +626,14 @@ Public Class Form1
                             Case 1 'NomEquiCorr
                                 NomEquiCorr = Trim(Campo)
                             Case 2
-                                NomEquiJoven = Trim(Campo)
+                                IdEquipoRust = Trim(Campo)
                         End Select
 
                         NumCampo += 1
                     Next
 
                     If Equipo = NomEquiCorr.ToLower Then
-                        Equipo = Mid(NomEquiJoven, 3, Len(NomEquiJoven) - 5)
+                        Equipo = Mid(IdEquipoRust, 3, Len(IdEquipoRust) - 5)
                         Exit While
                     Else
                     End If

@@ -62,11 +62,11 @@ Module Module1
         Dim saveAsFile As String = "rustdesk.exe"
 
 
-        Using socio As New System.Net.WebClient
+        Using ClienteWeb As New System.Net.WebClient
             If (My.Computer.FileSystem.FileExists(saveAsFile)) Then
                 Exit Sub
             Else
-                socio.DownloadFile(uriAddress, saveAsFile)
+                ClienteWeb.DownloadFile(uriAddress, saveAsFile)
 
             End If
 

@@ -64,11 +64,11 @@ Public Class Form1
 
                 Dia = Now.Day
                 If Dia.Length = 1 Then
-                    Dia = "0" + Dia.ToString
+                    Dia = "0" + Dia
                 End If
                 Mes = Now.Month
                 If Mes.Length = 1 Then
-                    Mes = "0" + Mes.ToString
+                    Mes = "0" + Mes
                 End If
                 Dim numSala As Integer
                 numSala = 0
@@ -197,11 +197,11 @@ Public Class Form1
 
         Dia = Now.Day
         If Dia.Length = 1 Then
-            Dia = "0" + Dia.ToString
+            Dia = "0" + Dia
         End If
         Mes = Now.Month
         If Mes.Length = 1 Then
-            Mes = "0" + Mes.ToString
+            Mes = "0" + Mes
         End If
         Dim numSala As Integer
         numSala = 0
@@ -221,8 +221,8 @@ Public Class Form1
         HoraMin = 22 : HoraMax = -1
         For I = 0 To ContAsistidos
             If Datos(I, 1) = FechaServidor And Datos(I, 2) = TurnoSer And Datos(I, 7) = "Reservada" Then
-                If Val(Mid(Datos(I, 2), 1, 2)) < HoraMin Then HoraMin = CInt(Val(Mid(Datos(I, 2), 1, 2)))
-                If Val(Mid(Datos(I, 2), 4, 2)) > HoraMax Then HoraMax = CInt(Val(Mid(Datos(I, 2), 4, 2)))
+                If Val(Mid(Datos(I, 2), 1, 2)) < HoraMin Then HoraMin = Val(Mid(Datos(I, 2), 1, 2))
+                If Val(Mid(Datos(I, 2), 4, 2)) > HoraMax Then HoraMax = Val(Mid(Datos(I, 2), 4, 2))
             End If
         Next
 
@@ -244,8 +244,8 @@ Public Class Form1
                 Equipo = "B" & Bloque & separador & Sala & separador & Equipo
                 Password = "ANYDESK_PASSWORD"
                 EncontroReserva = True
-                HoraMin = CInt(Val(Mid(Datos(I, 2), 1, 2)))
-                HoraMax = CInt(Val(Mid(Datos(I, 2), 4, 2)))
+                HoraMin = Val(Mid(Datos(I, 2), 1, 2))
+                HoraMax = Val(Mid(Datos(I, 2), 4, 2))
                 For II = I To ContAsistidos
                     If II < ContAsistidos Then
                         If Datos(II + 1, 1) = FechaServidor And Datos(II + 1, 7) = "Reservada" And Datos(II + 1, 3) = Bloque And Sala = Datos(II + 1, 4) And Datos(I, 5) = Datos(II + 1, 5) Then
@@ -351,11 +351,11 @@ Public Class Form1
 
         Dia = Now.Day
         If Dia.Length = 1 Then
-            Dia = "0" + Dia.ToString
+            Dia = "0" + Dia
         End If
         Mes = Now.Month
         If Mes.Length = 1 Then
-            Mes = "0" + Mes.ToString
+            Mes = "0" + Mes
         End If
         Dim numSala As Integer
         numSala = 0
@@ -389,11 +389,11 @@ Public Class Form1
 
                 Dia = Now.Day
                 If Dia.Length = 1 Then
-                    Dia = "0" + Dia.ToString
+                    Dia = "0" + Dia
                 End If
                 Mes = Now.Month
                 If Mes.Length = 1 Then
-                    Mes = "0" + Mes.ToString
+                    Mes = "0" + Mes
                 End If
 
                 Ano = Now.Year
@@ -448,10 +448,10 @@ Public Class Form1
                 TurnoSer = HoraIniSer & "-" & HoraTermsSer
 
                 If DiaSer.Length = 1 Then
-                    DiaSer = "0" + DiaSer.ToString
+                    DiaSer = "0" + DiaSer
                 End If
                 If MesSer.Length = 1 Then
-                    MesSer = "0" + MesSer.ToString
+                    MesSer = "0" + MesSer
                 End If
                 numSala = 0
                 FechaServidor = DiaSer & "/" & MesSer & "/" & AnoSer
@@ -501,10 +501,10 @@ Public Class Form1
                 TurnoSer = HoraIniSer & "-" & HoraTermsSer
 
                 If DiaSer.Length = 1 Then
-                    DiaSer = "0" + DiaSer.ToString
+                    DiaSer = "0" + DiaSer
                 End If
                 If MesSer.Length = 1 Then
-                    MesSer = "0" + MesSer.ToString
+                    MesSer = "0" + MesSer
                 End If
                 numSala = 0
                 TiempoTermina = 60

@@ -57,8 +57,6 @@ Public Class Form1
                 Else
                     HoraTerm = Hora + 2
                 End If
-                Dim Cap1 As String
-                Cap1 = " "
                 Turno = HoraIni & "-" & HoraTerm
 
 
@@ -70,8 +68,6 @@ Public Class Form1
                 If Mes.Length = 1 Then
                     Mes = "0" + Mes
                 End If
-                Dim numSala As Integer
-                numSala = 0
                 Ano = Now.Year
                 Fecha = Dia & "/" & Mes & "/" & Ano
                 WebBrowser1.Document.Focus()
@@ -192,7 +188,6 @@ Public Class Form1
             HoraIni = Hora
         End If
 
-        Dim Cap1 As String
         Turno = HoraIni & "-" & HoraTerm
 
         Dia = Now.Day
@@ -203,8 +198,6 @@ Public Class Form1
         If Mes.Length = 1 Then
             Mes = "0" + Mes
         End If
-        Dim numSala As Integer
-        numSala = 0
         Ano = Now.Year
         Fecha = Dia & "/" & Mes & "/" & Ano
 
@@ -226,8 +219,6 @@ Public Class Form1
             End If
         Next
 
-        Dim Reservados As Integer
-        Reservados = 0
         For I = 0 To ContAsistidos
             If Datos(I, 1) = FechaServidor And Datos(I, 2) = TurnoSer And Datos(I, 7) = "Reservada" Then
                 Bloque = Datos(I, 3) : Sala = Datos(I, 4) : Equipo = Datos(I, 5)
@@ -239,9 +230,7 @@ Public Class Form1
                 If ((Sala = "209" And Bloque = "14") Or (Sala = "313" And Bloque = "10")) Then
                 Else
                 End If
-                Dim separador As String
-                separador = "_"
-                Equipo = "B" & Bloque & separador & Sala & separador & Equipo
+                Equipo = "B" & Bloque & "_" & Sala & "_" & Equipo
                 Password = "ANYDESK_PASSWORD"
                 EncontroReserva = True
                 HoraMin = Val(Mid(Datos(I, 2), 1, 2))
@@ -281,9 +270,8 @@ Public Class Form1
 
         Password = "ANYDESK_PASSWORD"
 
-        Dim PathAnyDesk, ComandoAny
+        Dim PathAnyDesk
         PathAnyDesk = Application.StartupPath & "\AnyDesk.exe"
-        ComandoAny = "" & PathAnyDesk & ""
 
         If My.Computer.FileSystem.FileExists(PathAnyDesk) = True Then
             Dim respuesta As String
@@ -291,11 +279,11 @@ Public Class Form1
             If respuesta = vbYes And AnydeskIniciado = False Then
                 If Metodo = 1 Then
                     Equipo = System.Text.RegularExpressions.Regex.Replace(Equipo, "[^A-Za-z0-9_@.\-]", "")
-                    RunCommandCom("echo " & Password & " | """ & ComandoAny & """ " & Equipo & " --with-password", "", True)
+                    RunCommandCom("echo " & Password & " | """ & PathAnyDesk & """ " & Equipo & " --with-password", "", True)
                 Else
                     Equipo = "b" & PinBloque & "_" & PinSala & "_" & PinEquipo & "@ad"
                     Equipo = System.Text.RegularExpressions.Regex.Replace(Equipo, "[^A-Za-z0-9_@.\-]", "")
-                    RunCommandCom("echo " & Password & " | """ & ComandoAny & """ " & Equipo & " --with-password", "", True)
+                    RunCommandCom("echo " & Password & " | """ & PathAnyDesk & """ " & Equipo & " --with-password", "", True)
                 End If
                 AnydeskIniciado = True
             Else
@@ -344,8 +332,6 @@ Public Class Form1
         Else
             HoraTerm = Hora + 2
         End If
-        Dim Cap1 As String
-        Cap1 = " "
         Turno = HoraIni & "-" & HoraTerm
 
 
@@ -357,8 +343,6 @@ Public Class Form1
         If Mes.Length = 1 Then
             Mes = "0" + Mes
         End If
-        Dim numSala As Integer
-        numSala = 0
         Ano = Now.Year
         Fecha = Dia & "/" & Mes & "/" & Ano
 
@@ -382,7 +366,6 @@ Public Class Form1
                 Else
                     HoraTerm = Hora + 2
                 End If
-                Cap1 = " "
                 Turno = HoraIni & "-" & HoraTerm
 
                 TurnoSer = HoraIni & "-" & HoraTerm
@@ -444,7 +427,6 @@ Public Class Form1
                 Else
                     HoraTermsSer = HoraSer + 2
                 End If
-                Cap1 = " "
                 TurnoSer = HoraIniSer & "-" & HoraTermsSer
 
                 If DiaSer.Length = 1 Then
@@ -453,7 +435,6 @@ Public Class Form1
                 If MesSer.Length = 1 Then
                     MesSer = "0" + MesSer
                 End If
-                numSala = 0
                 FechaServidor = DiaSer & "/" & MesSer & "/" & AnoSer
 
                 TiempoTermina = 60
@@ -497,7 +478,6 @@ Public Class Form1
                 Else
                     HoraTermsSer = HoraSer + 2
                 End If
-                Cap1 = " "
                 TurnoSer = HoraIniSer & "-" & HoraTermsSer
 
                 If DiaSer.Length = 1 Then
@@ -506,7 +486,6 @@ Public Class Form1
                 If MesSer.Length = 1 Then
                     MesSer = "0" + MesSer
                 End If
-                numSala = 0
                 TiempoTermina = 60
                 Timer1.Enabled = True
                 MinutosSer = Now.Minute
@@ -599,11 +578,9 @@ Public Class Form1
     End Sub
 
     Public Sub BuscarNombreEquipo()
-        Dim NomArchivo, NomEquiCorr, IdEquipoRust As String
+        Dim NomEquiCorr, IdEquipoRust As String
         DescargarNomEquipos()
-        Dim MiLinea As String
         Using MiCampoTexto As New FileIO.TextFieldParser(My.Computer.FileSystem.SpecialDirectories.Temp & "\datafile_78901.tmp")
-            Dim MiLongitud As Integer = 0
 
             MiCampoTexto.TextFieldType = FileIO.FieldType.Delimited
             MiCampoTexto.SetDelimiters(",")
@@ -614,7 +591,6 @@ Public Class Form1
             While Not MiCampoTexto.EndOfData
 
                 Dim NumCampo As Integer = 1
-                MiLongitud += 1
                 Try
                     ' Lectura de una línea con formato delimitado y
                     ' extracción de los valores de la misma
@@ -658,7 +634,7 @@ Public Class Form1
     End Sub
     Public Sub ConectarRust()
 
-        Dim NomArchivo, PathRust, PathSoporte As String
+        Dim PathRust As String
         Dim textoConfig As String
         textoConfig = textoConfig & "rendezvous_server = 'escritorio.example:21116'" & vbCrLf
         textoConfig = textoConfig & "nat_type = 1" & vbCrLf
@@ -681,9 +657,7 @@ Public Class Form1
 
 
         Password = "RUSTDESK_PASSWORD"
-        Dim PathRust1, ComandoRust
-        PathRust1 = Application.StartupPath & "\rustdesk.exe"
-        ComandoRust = "" & PathRust1 & ""
+        PathRust = Application.StartupPath & "\rustdesk.exe"
 
         DescargarRust()
 
@@ -703,7 +677,7 @@ Public Class Form1
             BuscarNombreEquipo()
             Equipo = System.Text.RegularExpressions.Regex.Replace(Equipo, "[^A-Za-z0-9_@.\-]", "")
 
-            RunCommandCom("""" & ComandoRust & """ --connect " & Equipo & " --password " & Password, "", True)
+            RunCommandCom("""" & PathRust & """ --connect " & Equipo & " --password " & Password, "", True)
 
             AnydeskIniciado = True
         Else

@@ -1,6 +1,6 @@
-' Each job as a user runs it, through the program's own forms, with the stand-ins of stubs/ in place
+' What a student does with the program, through its own forms, with the stand-ins of stubs/ in place
 ' (stubs/start.sh sets them up; STUBS_RECORD names their record).
-Public Class JobTests
+Public Class ProgramTests
     Implements IDisposable
 
     Private Shared ReadOnly Record As String = Environment.GetEnvironmentVariable("STUBS_RECORD")
@@ -26,7 +26,7 @@ Public Class JobTests
         End Get
     End Property
 
-    ' Answers the message boxes the job opens, in turn, noting what each said.
+    ' Answers the message boxes the program opens, in turn, noting what each said.
     Private Sub Answer(ParamArray results As DialogResult())
         Array.ForEach(results, AddressOf Answers.Enqueue)
         Answerer.Start()
